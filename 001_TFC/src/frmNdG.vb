@@ -186,7 +186,7 @@ Public Class frmNdG
                 dgvHoja.Columns("Cod_aprobada").Visible = False
                 dgvHoja.Columns("Cod_autorizada").Visible = False
                 dgvHoja.Columns("Fecha_creada").Visible = False
-                dgvHoja.Columns("Motivo_Rechazo").Visible = False
+                dgvHoja.Columns("Motivo_rechazo").Visible = False
                 dgvHoja.Dock = DockStyle.Top
                 dgvHoja.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                 ' These captions are set by column position. They depend on the service returning

@@ -62,6 +62,8 @@ Public Class frmUtil
                 Me.valor_proyecto_elegido = CInt(dgvPrincipal.Item(0, cell_filas).Value)
             Else
                 Me.valor_gasto_elegido = dgvPrincipal.Item(0, cell_filas).Value
+                ' The price is the fourth column, which ConceptoGastos hides.
+                Me.valor_precio_gasto = dgvPrincipal.Item(3, cell_filas).Value
             End If
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch ex As Exception
