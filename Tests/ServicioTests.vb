@@ -12,7 +12,12 @@ Public Class Anfitrion
     Public ReadOnly Fabrica As New ChannelFactory(Of IService1)("BasicHttpBinding_IService1")
 
     Public Sub New()
+        ' Sin el contexto de sincronización de los formularios: las llamadas del cliente, que
+        ' esperan en el hilo de los formularios, no deben esperar a ese mismo hilo.
+        Dim contexto As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         Host.Open()
+        Threading.SynchronizationContext.SetSynchronizationContext(contexto)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
