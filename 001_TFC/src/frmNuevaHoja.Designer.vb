@@ -383,7 +383,6 @@ Partial Class frmNuevaHoja
         Me.lblAdjunto.Size = New System.Drawing.Size(110, 13)
         Me.lblAdjunto.TabIndex = 15
         Me.lblAdjunto.ForeColor = System.Drawing.Color.Blue
-        Me.lblAdjunto.Text = "Sin adjunto"
         '
         'btnAdjuntar
         '

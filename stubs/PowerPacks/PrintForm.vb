@@ -16,11 +16,13 @@ Namespace Printing
             contenedor.Add(Me)
         End Sub
 
-        ' Dibuja el formulario tal como se ve en una página y la manda a la impresora, a la vista
-        ' previa o al archivo PrintFileName, según PrintAction.
+        ' Copia el formulario tal como se ve en pantalla a una página y la manda a la impresora, a la
+        ' vista previa o al archivo PrintFileName, según PrintAction.
         Public Sub Print()
             Using imagen As New Bitmap(Form.Width, Form.Height)
-                Form.DrawToBitmap(imagen, New Rectangle(Point.Empty, imagen.Size))
+                Using g As Graphics = Graphics.FromImage(imagen)
+                    g.CopyFromScreen(Form.Location, Point.Empty, Form.Size)
+                End Using
                 Using documento As New PrintDocument
                     If PrinterSettings IsNot Nothing Then documento.PrinterSettings = PrinterSettings
                     documento.DocumentName = DocumentName
