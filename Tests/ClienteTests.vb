@@ -77,15 +77,7 @@ Public Class ClienteTests
     <Fact>
     Public Sub Ventana_principal_muestra_el_empleado_y_su_ultima_hoja()
         modulo_inicio.dataset = New DataSet
-        Dim entrar As Action(Of Form) = Sub(d As Form)
-                                            If TypeOf d Is frmLogin Then
-                                                CType(d, frmLogin).txtUser.Text = "3"
-                                                CType(d, frmLogin).txtPasswd.Text = "marta3"
-                                                CType(d, frmLogin).OK.PerformClick()
-                                            Else
-                                                d.Close()
-                                            End If
-                                        End Sub
+        Dim entrar As Action(Of Form) = Dialogos.Entrar(3, Sub(d As Form) d.Close())
         Using avisos As New Dialogos(entrar), principal As New frmNdG
             principal.Show()
             Assert.Equal({"Marta Sanz", "3", "1", "Desarrollo"}, {principal.lblna.Text, principal.txtCod.Text, principal.txtDeparCod.Text, principal.txtDepar.Text})
@@ -113,16 +105,10 @@ Public Class ClienteTests
         obj.AprobarHoja(aprobada, 5)
         Dim abierta As Integer = HojaAbierta(4, 2)
         Dim cuentas As New List(Of Integer)
-        Dim entrar As Action(Of Form) = Sub(d As Form)
-                                            If TypeOf d Is frmLogin Then
-                                                CType(d, frmLogin).txtUser.Text = "5"
-                                                CType(d, frmLogin).txtPasswd.Text = "elena5"
-                                                CType(d, frmLogin).OK.PerformClick()
-                                            Else
-                                                cuentas.Add(CType(d, frmResultado).dgvResultado.Rows.Count)
-                                                d.Close()
-                                            End If
-                                        End Sub
+        Dim entrar As Action(Of Form) = Dialogos.Entrar(5, Sub(d As Form)
+                                                               cuentas.Add(CType(d, frmResultado).dgvResultado.Rows.Count)
+                                                               d.Close()
+                                                           End Sub)
         modulo_inicio.dataset = New DataSet
         Using avisos As New Dialogos(entrar), principal As New frmNdG
             principal.Show()

@@ -52,16 +52,28 @@ Public Class Dialogos
         CType(campo("openSaveButton"), Button).PerformClick()
     End Sub
 
+    ' Escribe el código y la contraseña de un empleado de los datos de ejemplo y pulsa Aceptar.
+    Private Shared Sub Acceder(ByVal login As frmLogin, ByVal empleado As Integer)
+        Dim claves As String() = {"", "ana1", "luis2", "marta3", "jorge4", "elena5"}
+        login.txtUser.Text = empleado.ToString()
+        login.txtPasswd.Text = claves(empleado)
+        login.OK.PerformClick()
+    End Sub
+
+    ' Respuesta que entra en frmLogin como ese empleado y da a cualquier otro diálogo la respuesta "otro".
+    Public Shared Function Entrar(ByVal empleado As Integer, ByVal otro As Action(Of Form)) As Action(Of Form)
+        Return Sub(d As Form)
+                   If TypeOf d Is frmLogin Then Acceder(CType(d, frmLogin), empleado) Else otro(d)
+               End Sub
+    End Function
+
     ' Entra como lo hace frmLogin y carga los tipos de gasto como al arrancar.
     Public Shared Sub Sesion(ByVal empleado As Integer)
-        Dim claves As String() = {"", "ana1", "luis2", "marta3", "jorge4", "elena5"}
         modulo_inicio.dataset = New DataSet
         modulo_inicio.dataset.Tables.Add(modulo_inicio.obj.TablaTiposGastos().Tables(0).Copy)
         Using login As New frmLogin
             login.Show()
-            login.txtUser.Text = empleado.ToString()
-            login.txtPasswd.Text = claves(empleado)
-            login.OK.PerformClick()
+            Acceder(login, empleado)
         End Using
     End Sub
 End Class
