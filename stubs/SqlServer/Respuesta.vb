@@ -150,7 +150,7 @@ Public Class Respuesta
                 Else
                     Dim f As Date = If(TypeOf v Is Date, CDate(v), Date.Parse(v.ToString(), Globalization.CultureInfo.InvariantCulture))
                     If c.TipoTds = &H6F Then W.Write(CByte(8))
-                    W.Write(CInt((f.Date - New Date(1900, 1, 1)).TotalDays)) : W.Write(CUInt(Math.Round(f.TimeOfDay.TotalMilliseconds * 0.3)))
+                    W.Write(CInt((f.Date - Servidor.Inicio1900).TotalDays)) : W.Write(CUInt(Math.Round(f.TimeOfDay.TotalMilliseconds * 0.3)))
                 End If
             Case Else
                 Dim bytes As Byte() = Nothing

@@ -13,7 +13,7 @@ Module Servidor
     Private Db As SqliteConnection
     Private ReadOnly Cerrojo As New Object
     Private ReadOnly Declarados As New Dictionary(Of String, String)
-    Private ReadOnly Inicio1900 As New Date(1900, 1, 1)
+    Friend ReadOnly Inicio1900 As New Date(1900, 1, 1)
 
     Sub Main(ByVal args As String())
         Dim archivo As String = If(args.Length > 0, args(0), "tfc.db")
