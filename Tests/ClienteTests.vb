@@ -230,17 +230,33 @@ Public Class ClienteTests
             Assert.Equal({id.ToString(), "Jorge Díaz", "Cancelada", "Departamento 2", "1"}, {detalles.lblNumero.Text, detalles.lblNombreDatos.Text, detalles.lblEstadoDatos.Text, detalles.lblReferenciaDatos.Text, detalles.dgvGastos.Rows.Count.ToString()})
             Assert.Contains(detalles.Controls.OfType(Of TextBox)(), Function(t) t.Text = "Sin justificante")
             Assert.False(detalles.btnAprobar.Visible)
-            detalles.PictureBox1.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(detalles.PictureBox1, {EventArgs.Empty})
+            Dialogos.Clic(detalles.PictureBox1)
             Assert.Equal({"No hay ningun archivo adjunto"}, avisos.Textos)
         End Using
         obj.GuardarAdjunto(id, {1, 2, 3})
         Using detalles As New frmDetallesHoja(id)
             detalles.Show()
             Using avisos As New Dialogos(Sub(d) If d.Text = detalles.SaveFileDialog1.Title Then Dialogos.Archivo(detalles.SaveFileDialog1, copia) Else d.Close())
-                detalles.PictureBox1.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(detalles.PictureBox1, {EventArgs.Empty})
+                Dialogos.Clic(detalles.PictureBox1)
             End Using
         End Using
         Assert.Equal(New Byte() {1, 2, 3}, File.ReadAllBytes(copia))
+        obj.BorrarHoja(id)
+    End Sub
+
+    <Fact>
+    Public Sub Imprimir_los_detalles_saca_la_pagina_por_la_impresora_elegida()
+        Dialogos.Sesion(4)
+        Dim id As Integer = HojaAbierta(4, 2)
+        Dim archivo As String = Path.GetTempFileName()
+        ' Con el formulario en parte fuera de la pantalla: se imprime lo que se ve.
+        Using detalles As New frmDetallesHoja(id) With {.StartPosition = FormStartPosition.Manual, .Location = New Drawing.Point(Screen.PrimaryScreen.Bounds.Width - 300, Screen.PrimaryScreen.Bounds.Height - 200)}
+            detalles.Show()
+            Using avisos As New Dialogos(Sub(d) Dialogos.Imprimir(d, detalles.PrintDialog1, archivo))
+                Dialogos.Clic(detalles.pbImprimir)
+            End Using
+        End Using
+        Assert.NotEqual(0, New FileInfo(archivo).Length)
         obj.BorrarHoja(id)
     End Sub
 

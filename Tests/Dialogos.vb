@@ -45,11 +45,23 @@ Public Class Dialogos
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rejilla, {EventArgs.Empty})
     End Sub
 
+    ' Un clic sobre un control que no es un botón, como los iconos de frmDetallesHoja.
+    Public Shared Sub Clic(ByVal control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     ' En el diálogo de archivo abierto, escribe la ruta y pulsa Abrir o Guardar.
     Public Shared Sub Archivo(ByVal dialogo As FileDialog, ByVal ruta As String)
         Dim campo As Func(Of String, Object) = Function(n) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
         CType(campo("fileNameComboBox"), ComboBox).Text = ruta
         CType(campo("openSaveButton"), Button).PerformClick()
+    End Sub
+
+    ' En el diálogo de impresión, marca "Imprimir a archivo" con esa ruta y pulsa Aceptar.
+    Public Shared Sub Imprimir(ByVal d As Form, ByVal dialogo As PrintDialog, ByVal ruta As String)
+        CType(GetType(PrintDialog).GetField("chkbox_print", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo), CheckBox).Checked = True
+        dialogo.PrinterSettings.PrintFileName = ruta
+        d.AcceptButton.PerformClick()
     End Sub
 
     ' Escribe el código y la contraseña de un empleado de los datos de ejemplo y pulsa Aceptar.

@@ -17,11 +17,15 @@ Namespace Printing
         End Sub
 
         ' Copia el formulario tal como se ve en pantalla a una página y la manda a la impresora, a la
-        ' vista previa o al archivo PrintFileName, según PrintAction.
+        ' vista previa o al archivo PrintFileName, según PrintAction. Antes deja que se redibuje donde
+        ' estaba el diálogo que se acaba de cerrar; la parte que cae fuera de la pantalla queda en blanco.
         Public Sub Print()
+            Form.Refresh()
+            Application.DoEvents()
+            Dim visible As Rectangle = Rectangle.Intersect(Form.Bounds, SystemInformation.VirtualScreen)
             Using imagen As New Bitmap(Form.Width, Form.Height)
                 Using g As Graphics = Graphics.FromImage(imagen)
-                    g.CopyFromScreen(Form.Location, Point.Empty, Form.Size)
+                    If Not visible.IsEmpty Then g.CopyFromScreen(visible.Location, visible.Location - New Size(Form.Location), visible.Size)
                 End Using
                 Using documento As New PrintDocument
                     If PrinterSettings IsNot Nothing Then documento.PrinterSettings = PrinterSettings
