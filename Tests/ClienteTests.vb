@@ -71,6 +71,7 @@ Public Class ClienteTests
             Assert.Equal(DialogResult.OK, login.DialogResult)
             Assert.Equal({3, 1}, {modulo_inicio.cod_emp, modulo_inicio.dept_emp})
             Assert.Equal("Marta Sanz", modulo_inicio.nombre_emp)
+            Assert.Equal("", modulo_inicio.dataset.Tables("Empleado").Rows.Find(3)(5))
         End Using
     End Sub
 

@@ -18,6 +18,9 @@ Public Class Anfitrion
         Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         Host.Open()
         Threading.SynchronizationContext.SetSynchronizationContext(contexto)
+        ' Bajo Mono, Open deja una transacción en este hilo: las pruebas que llaman a Service1
+        ' directamente, como el anfitrión en los suyos, la abren sin ella.
+        Transactions.Transaction.Current = Nothing
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -67,11 +70,12 @@ Public Class ServicioTests
     End Sub
 
     <Fact>
-    Public Sub ComprobarEmpleado_busca_por_codigo_con_su_departamento_y_clave()
+    Public Sub ComprobarEmpleado_busca_por_codigo_con_su_departamento_y_ComprobarPassword_su_clave()
         Dim empleado As DataRow = S.ComprobarEmpleado().Tables("Empleado").Rows.Find("3")
         Assert.Equal("Marta Sanz", empleado(1))
         Assert.Equal(1, empleado(4))
-        Assert.Equal("marta3", empleado(5))
+        Assert.Equal("", empleado(5))
+        Assert.Equal({True, False, False, False}, {S.ComprobarPassword(3, "marta3"), S.ComprobarPassword(3, "MARTA3"), S.ComprobarPassword(4, "marta3"), S.ComprobarPassword(9, "")})
     End Sub
 
     <Fact>
@@ -114,7 +118,15 @@ Public Class ServicioTests
         Assert.Equal(10.5D, CDec(f("Importe")))
         Assert.Equal(Origen, f("Fecha_origen"))
         Assert.Equal(DBNull.Value, f("Fecha_creada"))
+        ' Con otra hoja 'Creada' del empleado, devuelve la nueva.
+        Dim otra As Integer = S.GuardarHojaNueva(4, 2, "Vigo", Origen, Destino, "1", "España", "Feria")
+        Assert.Equal("Vigo", Fila(otra)("Localidad"))
+        ' Un error deja la conexión cerrada para la siguiente llamada.
+        Dim servicio As New Service1
+        Assert.Throws(Of FormatException)(Function() servicio.GuardarHojaNueva(4, 2, "Vigo", Origen, Destino, "1,5", "España", "Feria"))
+        Assert.Equal("Jorge Díaz", servicio.NombreEmpleado(4))
         S.BorrarHoja(hoja)
+        S.BorrarHoja(otra)
     End Sub
 
     <Fact>
@@ -133,7 +145,10 @@ Public Class ServicioTests
         Dim f As DataRow = Fila(hoja)
         Assert.Equal("Abierta", f("Estado"))
         Assert.Equal(Date.Today, f("Fecha_creada"))
+        Dim otra As Integer = S.SolicitarPagoHojaNueva(4, 2, "Vigo", Origen, Destino, "5", "España", "Feria")
+        Assert.Equal("Vigo", Fila(otra)("Localidad"))
         S.BorrarHoja(hoja)
+        S.BorrarHoja(otra)
     End Sub
 
     <Fact>
@@ -198,6 +213,11 @@ Public Class ServicioTests
         Assert.Equal({"DIE", "2", "26.67", "53.34"}, {gasto("Concepto"), gasto("Unidades").ToString(), CDec(gasto("Importe")).ToString(Globalization.CultureInfo.InvariantCulture), CDec(gasto("Total")).ToString(Globalization.CultureInfo.InvariantCulture)})
         Dim id As Integer = gasto(0)
         Assert.Equal(1, S.ActualizarGasto(id, "Francia", "HOT", 1, "65,97", "65,97", Destino))
+        Dim otra As Integer = NuevaHoja()
+        S.GuardarGastosHojaNueva(otra, "España", "KM", 1, "0.19", "0.19", Origen)
+        Assert.Equal({id}, Ids(S.GastosdeHoja(hoja).Tables(0)))
+        S.EliminarGasto(Ids(S.GastosHoja(otra).Tables(0))(0))
+        S.BorrarHoja(otra)
         gasto = S.GastosdeHoja(hoja).Tables(0).Rows.Find(id)
         Assert.Equal({"Francia", "HOT", "65.97"}, {gasto("Pais"), gasto("Concepto"), CDec(gasto("Total")).ToString(Globalization.CultureInfo.InvariantCulture)})
         Assert.Equal(Destino, gasto("Fecha"))
@@ -223,5 +243,22 @@ Public Class ServicioTests
     Public Sub ComprobarFestividad_con_la_fecha_en_texto()
         Assert.True(S.ComprobarFestividad(New Date(2026, 12, 25)))
         Assert.False(S.ComprobarFestividad(New Date(2026, 12, 24)))
+    End Sub
+
+    <Fact>
+    Public Sub Las_fechas_no_dependen_de_la_cultura_del_servicio()
+        Dim cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Dim servicio As New Service1
+            Dim hoja As Integer = servicio.SolicitarPagoHojaNueva(4, 2, "Lugo", Origen, Destino, "5", "España", "Cliente")
+            Assert.True(servicio.AprobarHoja(hoja, 5))
+            Dim f As DataRow = Fila(hoja)
+            Assert.Equal({Origen, Destino, Date.Today}, {f("Fecha_origen"), f("Fecha_destino"), f("Fecha_aprobacion")})
+            Assert.True(servicio.ComprobarFestividad(New Date(2026, 12, 25)))
+            S.BorrarHoja(hoja)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
     End Sub
 End Class

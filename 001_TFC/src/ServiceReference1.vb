@@ -34,6 +34,10 @@ Namespace ServiceReference1
             Return Llamar(Function(c) c.ComprobarEmpleado())
         End Function
 
+        Public Function ComprobarPassword(ByVal empleado As Integer, ByVal password As String) As Boolean Implements IService1.ComprobarPassword
+            Return Llamar(Function(c) c.ComprobarPassword(empleado, password))
+        End Function
+
         Public Function NombreDepartamento(ByVal dept As Integer) As String Implements IService1.NombreDepartamento
             Return Llamar(Function(c) c.NombreDepartamento(dept))
         End Function

@@ -19,9 +19,10 @@ Public Class frmLogin
                 cod_emp = datarow.Item(0)
                 nombre_emp = datarow.Item(1)
                 dept_emp = datarow.Item(4)
-                passwd = datarow.Item(5)
+                passwd = txtPasswd.Text
 
-                If txtPasswd.Text = passwd Then
+                'La contraseña se comprueba en el servicio, que no la envía al cliente
+                If obj.ComprobarPassword(cod_emp, passwd) Then
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                 Else
                     MessageBox.Show("La contraseña es inválida", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -15,6 +15,10 @@ Public Interface IService1
     <OperationContract()>
     Function ComprobarEmpleado() As DataSet
 
+    'Comprobar la contraseña de un empleado
+    <OperationContract()>
+    Function ComprobarPassword(ByVal empleado As Integer, ByVal password As String) As Boolean
+
     'Devolver nombre del departamento
     <OperationContract()>
     Function NombreDepartamento(ByVal dept As Integer) As String

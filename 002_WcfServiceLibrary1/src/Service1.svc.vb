@@ -28,28 +28,58 @@ Public Class Service1
     Public Function ComprobarEmpleado() As DataSet Implements IService1.ComprobarEmpleado
         Dim Empleados As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Empleado"
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(Empleados, "Empleado")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from Empleado"
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(Empleados, "Empleado")
+            'La contraseña (posición 5) no sale del servicio: se comprueba con ComprobarPassword
+            For Each empleado As DataRow In Empleados.Tables("Empleado").Rows
+                empleado(5) = ""
+            Next
+            Empleados.AcceptChanges()
+        Finally
+            Conexion.Close()
+        End Try
         Return Empleados
+    End Function
+
+    'Comprobar la contraseña de un empleado
+    Public Function ComprobarPassword(ByVal empleado As Integer, ByVal password As String) As Boolean Implements IService1.ComprobarPassword
+        Dim valida As Boolean = False
+        Conexion.Open()
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Select * from Empleado where cod_emp = @empleado"
+            ComandoSql.Parameters.AddWithValue("@empleado", empleado)
+            Dim lector As SqlDataReader = ComandoSql.ExecuteReader()
+            If lector.Read() Then
+                valida = String.Equals(lector(5).ToString(), password)
+            End If
+            lector.Close()
+        Finally
+            Conexion.Close()
+        End Try
+        Return valida
     End Function
 
     'Devolver el nombre de departamento
     Public Function NombreDepartamento(ByVal dept As Integer) As String Implements IService1.NombreDepartamento
         Dim nom_dep As String = ""
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Departamento where Cod_dep = " + dept.ToString()
-        Dim lector As SqlDataReader = ComandoSql.ExecuteReader()
+        Try
+            ComandoSql.CommandText = "Select * from Departamento where Cod_dep = " + dept.ToString()
+            Dim lector As SqlDataReader = ComandoSql.ExecuteReader()
 
-        If lector.HasRows = True Then
-            While lector.Read()
-                nom_dep = lector(1)
-            End While
-        End If
-        lector.Close()
-        Conexion.Close()
+            If lector.HasRows = True Then
+                While lector.Read()
+                    nom_dep = lector(1)
+                End While
+            End If
+            lector.Close()
+        Finally
+            Conexion.Close()
+        End Try
         Return nom_dep
     End Function
 
@@ -57,11 +87,14 @@ Public Class Service1
     Public Function DevolverHojas() As DataSet Implements IService1.DevolverHojas
         Dim Hojas As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Hoja"
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(Hojas, "Hoja")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from Hoja"
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(Hojas, "Hoja")
+        Finally
+            Conexion.Close()
+        End Try
         Return Hojas
     End Function
 
@@ -69,18 +102,21 @@ Public Class Service1
     Public Function JefedeDepartamento(ByVal dept As Integer) As Integer Implements IService1.JefedeDepartamento
         Dim jefeIntro As Integer
         Conexion.Open()
+        Try
 
-        ComandoSql.CommandText = "Select * from JefeDepartamento where Cod_dept = " + dept.ToString()
-        Dim cargo As SqlDataReader = ComandoSql.ExecuteReader()
+            ComandoSql.CommandText = "Select * from JefeDepartamento where Cod_dept = " + dept.ToString()
+            Dim cargo As SqlDataReader = ComandoSql.ExecuteReader()
 
-        If cargo.HasRows = True Then
-            While cargo.Read()
-                jefeIntro = cargo(0)
-            End While
-        End If
+            If cargo.HasRows = True Then
+                While cargo.Read()
+                    jefeIntro = cargo(0)
+                End While
+            End If
 
-        cargo.Close()
-        Conexion.Close()
+            cargo.Close()
+        Finally
+            Conexion.Close()
+        End Try
 
         Return jefeIntro
     End Function
@@ -88,19 +124,22 @@ Public Class Service1
     Public Function JefedeProyecto(ByVal Proyecto As Integer) As Integer Implements IService1.JefedeProyecto
         Dim JefeIntro As Integer
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from JefeProyecto where cod_emp = " + Proyecto.ToString()
-        Dim cargo As SqlDataReader = ComandoSql.ExecuteReader()
+        Try
+            ComandoSql.CommandText = "Select * from JefeProyecto where cod_emp = " + Proyecto.ToString()
+            Dim cargo As SqlDataReader = ComandoSql.ExecuteReader()
 
-        If cargo.HasRows = True Then
-            While cargo.Read()
-                JefeIntro = cargo(1)
-            End While
-        Else
-            JefeIntro = 0
-        End If
+            If cargo.HasRows = True Then
+                While cargo.Read()
+                    JefeIntro = cargo(1)
+                End While
+            Else
+                JefeIntro = 0
+            End If
 
-        cargo.Close()
-        Conexion.Close()
+            cargo.Close()
+        Finally
+            Conexion.Close()
+        End Try
 
         Return JefeIntro
     End Function
@@ -109,11 +148,14 @@ Public Class Service1
     Public Function HojasDepartamento(ByVal dept As Integer) As DataSet Implements IService1.HojasDepartamento
         Dim Hojas As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from HOJA where Estado != 'Creada' And (Referencia = " + dept.ToString() + " OR Referencia IN (select Cod_proyecto from Proyecto where cod_dep = " + dept.ToString() + "))"
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(Hojas, "HojasDepartamento")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from HOJA where Estado != 'Creada' And (Referencia = " + dept.ToString() + " OR Referencia IN (select Cod_proyecto from Proyecto where cod_dep = " + dept.ToString() + "))"
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(Hojas, "HojasDepartamento")
+        Finally
+            Conexion.Close()
+        End Try
         Return Hojas
     End Function
 
@@ -121,11 +163,14 @@ Public Class Service1
     Public Function HojasEmpleado(ByVal empleado As Integer) As DataSet Implements IService1.HojasEmpleado
         Dim Hojas As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Hoja where cod_emp=" + empleado.ToString()
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(Hojas, "HojasEmpleado")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from Hoja where cod_emp=" + empleado.ToString()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(Hojas, "HojasEmpleado")
+        Finally
+            Conexion.Close()
+        End Try
         Return Hojas
     End Function
 
@@ -133,11 +178,14 @@ Public Class Service1
     Public Function HojasProyecto(ByVal Referencia As Integer) As DataSet Implements IService1.HojasProyecto
         Dim Hojas As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from HOJA where Estado != 'Creada' And Referencia = " + Referencia.ToString()
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(Hojas, "HojasProyecto")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from HOJA where Estado != 'Creada' And Referencia = " + Referencia.ToString()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(Hojas, "HojasProyecto")
+        Finally
+            Conexion.Close()
+        End Try
         Return Hojas
     End Function
 
@@ -145,11 +193,14 @@ Public Class Service1
     Public Function EmpleadosdeProyecto(ByVal Referencia As Integer) As DataSet Implements IService1.EmpleadosdeProyecto
         Dim Empleados As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select Cod_emp, Nombre from Empleado where cod_emp IN (Select cod_emp from EmpleadoProyecto where cod_proyecto = " + Referencia.ToString() + ")"
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(Empleados, "EmpleadosDeProyecto")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select Cod_emp, Nombre from Empleado where cod_emp IN (Select cod_emp from EmpleadoProyecto where cod_proyecto = " + Referencia.ToString() + ")"
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(Empleados, "EmpleadosDeProyecto")
+        Finally
+            Conexion.Close()
+        End Try
         Return Empleados
     End Function
 
@@ -157,11 +208,14 @@ Public Class Service1
     Public Function DatosHoja(ByVal idhoja As Integer) As DataSet Implements IService1.DatosHoja
         Dim hoja As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Hoja where id_hoja = " + idhoja.ToString()
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(hoja, "Hoja")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from Hoja where id_hoja = " + idhoja.ToString()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(hoja, "Hoja")
+        Finally
+            Conexion.Close()
+        End Try
         Return hoja
     End Function
 
@@ -169,16 +223,19 @@ Public Class Service1
     Public Function NombreEmpleado(ByVal empleado As Integer) As String Implements IService1.NombreEmpleado
         Dim empl As String = ""
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Empleado where cod_emp = " + empleado.ToString()
-        Dim coincide As SqlDataReader = ComandoSql.ExecuteReader()
-        If coincide.HasRows = True Then
-            While coincide.Read()
-                empl = coincide(1)
-            End While
-        End If
+        Try
+            ComandoSql.CommandText = "Select * from Empleado where cod_emp = " + empleado.ToString()
+            Dim coincide As SqlDataReader = ComandoSql.ExecuteReader()
+            If coincide.HasRows = True Then
+                While coincide.Read()
+                    empl = coincide(1)
+                End While
+            End If
 
-        coincide.Close()
-        Conexion.Close()
+            coincide.Close()
+        Finally
+            Conexion.Close()
+        End Try
         Return empl
     End Function
 
@@ -186,15 +243,18 @@ Public Class Service1
     Public Function EsDepartamento(ByVal dept As Integer) As Boolean Implements IService1.EsDepartamento
         Dim es As Boolean = False
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Departamento where cod_dep = " + dept.ToString()
-        Dim resultado As SqlDataReader = ComandoSql.ExecuteReader()
-        If resultado.HasRows() = True Then
-            es = True
-        Else
-            es = False
-        End If
-        resultado.Close()
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from Departamento where cod_dep = " + dept.ToString()
+            Dim resultado As SqlDataReader = ComandoSql.ExecuteReader()
+            If resultado.HasRows() = True Then
+                es = True
+            Else
+                es = False
+            End If
+            resultado.Close()
+        Finally
+            Conexion.Close()
+        End Try
         Return es
     End Function
 
@@ -202,11 +262,14 @@ Public Class Service1
     Public Function GastosHoja(ByVal hoja As Integer) As DataSet Implements IService1.GastosHoja
         Dim gastos As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Gasto where cod_hoja = " + hoja.ToString()
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(gastos, "Gasto")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from Gasto where cod_hoja = " + hoja.ToString()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(gastos, "Gasto")
+        Finally
+            Conexion.Close()
+        End Try
         Return gastos
     End Function
 
@@ -214,16 +277,19 @@ Public Class Service1
         Dim fin As Integer
         Dim resultado As Boolean = False
         Conexion.Open()
-        ComandoSql.Parameters.Clear()
-        ComandoSql.CommandText = "Update Hoja Set Estado = 'Cancelada', Motivo_rechazo = @motivo where id_hoja = " + hoja.ToString()
-        ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
-        Conexion.Close()
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Update Hoja Set Estado = 'Cancelada', Motivo_rechazo = @motivo where id_hoja = " + hoja.ToString()
+            ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return resultado
     End Function
 
@@ -231,14 +297,19 @@ Public Class Service1
         Dim fin As Integer
         Dim resultado As Boolean = False
         Conexion.Open()
-        ComandoSql.CommandText = "Update Hoja Set Estado = 'Aprobada', Fecha_aprobacion='" + Date.Today.Date + "', Cod_aprobada= " + empleado.ToString() + " where id_hoja = " + hoja.ToString()
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
-        Conexion.Close()
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Update Hoja Set Estado = 'Aprobada', Fecha_aprobacion=@fecha_aprobacion, Cod_aprobada= " + empleado.ToString() + " where id_hoja = " + hoja.ToString()
+            ComandoSql.Parameters.AddWithValue("@fecha_aprobacion", Date.Today)
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return resultado
     End Function
 
@@ -246,14 +317,19 @@ Public Class Service1
         Dim fin As Integer
         Dim resultado As Boolean = False
         Conexion.Open()
-        ComandoSql.CommandText = "Update Hoja Set Estado = 'Cerrada', fecha_autorizada='" + Date.Today.Date + "', cod_autorizada= " + empleado.ToString() + " where id_hoja = " + hoja.ToString()
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
-        Conexion.Close()
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Update Hoja Set Estado = 'Cerrada', fecha_autorizada=@fecha_autorizada, cod_autorizada= " + empleado.ToString() + " where id_hoja = " + hoja.ToString()
+            ComandoSql.Parameters.AddWithValue("@fecha_autorizada", Date.Today)
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return resultado
     End Function
 
@@ -261,11 +337,14 @@ Public Class Service1
     Public Function TablaTiposGastos() As DataSet Implements IService1.TablaTiposGastos
         Dim gastos As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Tipos_Gasto"
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(gastos, "Tipos_Gasto")
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Select * from Tipos_Gasto"
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(gastos, "Tipos_Gasto")
+        Finally
+            Conexion.Close()
+        End Try
         Return gastos
     End Function
 
@@ -277,37 +356,42 @@ Public Class Service1
         Dim devuelve As Integer = 0
 
         Conexion.Open()
-        ComandoSql.Parameters.Clear()
-        ComandoSql.CommandText = "INSERT INTO HOJA (cod_emp,Referencia,Localidad,Fecha_origen,Fecha_destino,Importe,Pais,Estado,Motivo) VALUES (" + empleado.ToString() + "," + referencia.ToString() + ",@localidad,'" + fecha_origen + "','" + fecha_destino + "',@importe,@pais,'Creada',@motivo)"
-        ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
-        ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
-        ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
-        ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "INSERT INTO HOJA (cod_emp,Referencia,Localidad,Fecha_origen,Fecha_destino,Importe,Pais,Estado,Motivo) VALUES (" + empleado.ToString() + "," + referencia.ToString() + ",@localidad,@fecha_origen,@fecha_destino,@importe,@pais,'Creada',@motivo)"
+            ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
+            ComandoSql.Parameters.AddWithValue("@fecha_origen", fecha_origen)
+            ComandoSql.Parameters.AddWithValue("@fecha_destino", fecha_destino)
+            ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
+            ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
 
-        ComandoSql.CommandText = "Select * from Hoja where Cod_emp =" + empleado.ToString() + " and Estado = 'Creada'"
+            'El id que la base de datos acaba de dar a la hoja en esta conexión
+            ComandoSql.CommandText = "Select @@IDENTITY"
 
-        Dim lect As SqlDataReader = ComandoSql.ExecuteReader()
+            Dim lect As SqlDataReader = ComandoSql.ExecuteReader()
 
-        If lect.HasRows = True Then
+            If lect.HasRows = True Then
 
-            While lect.Read()
+                While lect.Read()
 
-                devuelve = lect(0)
-                Exit While
+                    devuelve = lect(0)
+                    Exit While
 
-            End While
+                End While
 
-        End If
+            End If
 
-        lect.Close()
-
-        Conexion.Close()
+            lect.Close()
+        Finally
+            Conexion.Close()
+        End Try
         Return devuelve
     End Function
 
@@ -317,37 +401,43 @@ Public Class Service1
         Dim devuelve As Integer = 0
 
         Conexion.Open()
-        ComandoSql.Parameters.Clear()
-        ComandoSql.CommandText = "INSERT INTO HOJA (cod_emp,Referencia,Localidad,Fecha_origen,Fecha_destino,Importe,Pais,Fecha_creada,Estado,Motivo) VALUES (" + empleado.ToString() + "," + referencia.ToString() + ",@localidad,'" + fecha_origen + "','" + fecha_destino + "',@importe,@pais,'" + Date.Today.Date + "','Abierta',@motivo)"
-        ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
-        ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
-        ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
-        ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "INSERT INTO HOJA (cod_emp,Referencia,Localidad,Fecha_origen,Fecha_destino,Importe,Pais,Fecha_creada,Estado,Motivo) VALUES (" + empleado.ToString() + "," + referencia.ToString() + ",@localidad,@fecha_origen,@fecha_destino,@importe,@pais,@fecha_creada,'Abierta',@motivo)"
+            ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
+            ComandoSql.Parameters.AddWithValue("@fecha_origen", fecha_origen)
+            ComandoSql.Parameters.AddWithValue("@fecha_destino", fecha_destino)
+            ComandoSql.Parameters.AddWithValue("@fecha_creada", Date.Today)
+            ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
+            ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
 
-        ComandoSql.CommandText = "Select * from Hoja where Cod_emp =" + empleado.ToString() + " and Estado = 'Abierta'"
+            'El id que la base de datos acaba de dar a la hoja en esta conexión
+            ComandoSql.CommandText = "Select @@IDENTITY"
 
-        Dim lect As SqlDataReader = ComandoSql.ExecuteReader()
+            Dim lect As SqlDataReader = ComandoSql.ExecuteReader()
 
-        If lect.HasRows = True Then
+            If lect.HasRows = True Then
 
-            While lect.Read()
+                While lect.Read()
 
-                devuelve = lect(0)
-                Exit While
+                    devuelve = lect(0)
+                    Exit While
 
-            End While
+                End While
 
-        End If
+            End If
 
-        lect.Close()
-
-        Conexion.Close()
+            lect.Close()
+        Finally
+            Conexion.Close()
+        End Try
         Return devuelve
     End Function
 
@@ -355,14 +445,16 @@ Public Class Service1
     Public Function ProyectosDepartamento(ByVal departamento As Integer) As DataSet Implements IService1.ProyectosDepartamento
         Dim proys As New DataSet
         Conexion.Open()
+        Try
 
-        ComandoSql.CommandText = "Select cod_proyecto, nombre_proyecto from Proyecto where cod_dep =" + departamento.ToString()
+            ComandoSql.CommandText = "Select cod_proyecto, nombre_proyecto from Proyecto where cod_dep =" + departamento.ToString()
 
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(proys, "ProyectosDepartamento")
-
-        Conexion.Close()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(proys, "ProyectosDepartamento")
+        Finally
+            Conexion.Close()
+        End Try
 
         Return proys
     End Function
@@ -370,28 +462,32 @@ Public Class Service1
     Public Function ProyectosTrabajaEmpleado(ByVal empleado As Integer) As DataSet Implements IService1.ProyectosTrabajaEmpleado
         Dim proys As New DataSet
         Conexion.Open()
+        Try
 
-        ComandoSql.CommandText = "Select Cod_proyecto,nombre_proyecto from Proyecto where cod_proyecto IN (Select Cod_proyecto from EmpleadoProyecto where Cod_emp = " + empleado.ToString() + ")"
+            ComandoSql.CommandText = "Select Cod_proyecto,nombre_proyecto from Proyecto where cod_proyecto IN (Select Cod_proyecto from EmpleadoProyecto where Cod_emp = " + empleado.ToString() + ")"
 
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(proys, "ProyectosTrabajaEmpleado")
-
-        Conexion.Close()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(proys, "ProyectosTrabajaEmpleado")
+        Finally
+            Conexion.Close()
+        End Try
         Return proys
     End Function
 
     Public Function ProyectosAbiertosEmpleado(ByVal empleado As Integer) As DataSet Implements IService1.ProyectosAbiertosEmpleado
         Dim proys As New DataSet
         Conexion.Open()
+        Try
 
-        ComandoSql.CommandText = "Select Cod_proyecto,nombre_proyecto from Proyecto where Estado = 'Abierto' AND cod_proyecto IN (Select Cod_proyecto from EmpleadoProyecto where Cod_emp = " + empleado.ToString() + ")"
+            ComandoSql.CommandText = "Select Cod_proyecto,nombre_proyecto from Proyecto where Estado = 'Abierto' AND cod_proyecto IN (Select Cod_proyecto from EmpleadoProyecto where Cod_emp = " + empleado.ToString() + ")"
 
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(proys, "ProyectosAbiertosEmpleado")
-
-        Conexion.Close()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(proys, "ProyectosAbiertosEmpleado")
+        Finally
+            Conexion.Close()
+        End Try
         Return proys
     End Function
 
@@ -400,19 +496,25 @@ Public Class Service1
         Dim fin As Integer
         Dim resultado As Boolean = False
         Conexion.Open()
-        ComandoSql.Parameters.Clear()
-        ComandoSql.CommandText = "Update Hoja Set Referencia = " + referencia.ToString() + ",Localidad = @localidad, Fecha_origen = '" + fecha_origen + "',Fecha_destino = '" + fecha_destino + "',Importe = @importe, Pais = @pais,Motivo = @motivo, Fecha_creada = '" + Date.Today.Date + "' where id_hoja = " + hoja.ToString()
-        ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
-        ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
-        ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
-        ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
-        Conexion.Close()
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Update Hoja Set Referencia = " + referencia.ToString() + ",Localidad = @localidad, Fecha_origen = @fecha_origen,Fecha_destino = @fecha_destino,Importe = @importe, Pais = @pais,Motivo = @motivo, Fecha_creada = @fecha_creada where id_hoja = " + hoja.ToString()
+            ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
+            ComandoSql.Parameters.AddWithValue("@fecha_origen", fecha_origen)
+            ComandoSql.Parameters.AddWithValue("@fecha_destino", fecha_destino)
+            ComandoSql.Parameters.AddWithValue("@fecha_creada", Date.Today)
+            ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
+            ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return resultado
     End Function
 
@@ -422,23 +524,27 @@ Public Class Service1
         Dim resultado As Boolean = False
 
         Conexion.Open()
+        Try
 
-        total = Replace(total.ToString(), ",", ".")
-        importe = Replace(importe.ToString(), ",", ".")
+            total = Replace(total.ToString(), ",", ".")
+            importe = Replace(importe.ToString(), ",", ".")
 
-        ComandoSql.Parameters.Clear()
-        ComandoSql.CommandText = "INSERT INTO GASTO (cod_hoja,Pais,Concepto,Unidades,Importe,Total,Fecha) VALUES (" + hoja.ToString() + ",@pais,@concepto," + unidades.ToString() + ",@importe,@total,'" + fecha.Date + "')"
-        ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
-        ComandoSql.Parameters.AddWithValue("@concepto", If(concepto, ""))
-        ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
-        ComandoSql.Parameters.AddWithValue("@total", Decimal.Parse(total, NumberStyles.Float, CultureInfo.InvariantCulture))
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
-        Conexion.Close()
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "INSERT INTO GASTO (cod_hoja,Pais,Concepto,Unidades,Importe,Total,Fecha) VALUES (" + hoja.ToString() + ",@pais,@concepto," + unidades.ToString() + ",@importe,@total,@fecha)"
+            ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
+            ComandoSql.Parameters.AddWithValue("@concepto", If(concepto, ""))
+            ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@total", Decimal.Parse(total, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@fecha", fecha.Date)
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return fin
     End Function
 
@@ -446,28 +552,37 @@ Public Class Service1
     Public Function GastosdeHoja(ByVal hoja As Integer) As DataSet Implements IService1.GastosdeHoja
         Dim gastos As New DataSet
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Gasto"
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(gastos, "GastoHoja")
-        Conexion.Close()
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Select * from Gasto where cod_hoja = @hoja"
+            ComandoSql.Parameters.AddWithValue("@hoja", hoja)
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(gastos, "GastoHoja")
+        Finally
+            Conexion.Close()
+        End Try
         Return gastos
     End Function
 
     'Actualizar gasto
     Public Function ActualizarGasto(ByVal gasto As Integer, ByVal pais As String, ByVal concepto As String, ByVal unidades As Integer, ByVal importe As String, ByVal total As String, ByVal fecha As Date) As Integer Implements IService1.ActualizarGasto
         Conexion.Open()
-        total = Replace(total.ToString(), ",", ".")
-        importe = Replace(importe.ToString(), ",", ".")
-        ComandoSql.Parameters.Clear()
-        ComandoSql.CommandText = "Update Gasto set Pais = @pais, Concepto = @concepto,Unidades=" + unidades.ToString() + ",Importe = @importe,Total = @total,Fecha = '" + fecha.Date + "' where id_gasto = " + gasto.ToString()
-        ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
-        ComandoSql.Parameters.AddWithValue("@concepto", If(concepto, ""))
-        ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
-        ComandoSql.Parameters.AddWithValue("@total", Decimal.Parse(total, NumberStyles.Float, CultureInfo.InvariantCulture))
-        Dim fin As Integer = ComandoSql.ExecuteNonQuery()
-        Conexion.Close()
-        Return fin
+        Try
+            total = Replace(total.ToString(), ",", ".")
+            importe = Replace(importe.ToString(), ",", ".")
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Update Gasto set Pais = @pais, Concepto = @concepto,Unidades=" + unidades.ToString() + ",Importe = @importe,Total = @total,Fecha = @fecha where id_gasto = " + gasto.ToString()
+            ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
+            ComandoSql.Parameters.AddWithValue("@concepto", If(concepto, ""))
+            ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@total", Decimal.Parse(total, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@fecha", fecha.Date)
+            Dim fin As Integer = ComandoSql.ExecuteNonQuery()
+            Return fin
+        Finally
+            Conexion.Close()
+        End Try
     End Function
 
     'Eliminar gasto
@@ -475,9 +590,12 @@ Public Class Service1
         Dim fin As Integer
         Dim resultado As Boolean = False
         Conexion.Open()
-        ComandoSql.CommandText = "Delete from Gasto where id_gasto = " + id.ToString()
-        fin = ComandoSql.ExecuteNonQuery()
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Delete from Gasto where id_gasto = " + id.ToString()
+            fin = ComandoSql.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
         Return fin
     End Function
 
@@ -485,19 +603,25 @@ Public Class Service1
         Dim fin As Integer
         Dim resultado As Boolean = False
         Conexion.Open()
-        ComandoSql.Parameters.Clear()
-        ComandoSql.CommandText = "Update Hoja Set Referencia = " + referencia.ToString() + ",Localidad = @localidad, Fecha_origen = '" + fecha_origen + "',Fecha_destino = '" + fecha_destino + "',Importe = @importe, Pais = @pais,Motivo = @motivo, Fecha_creada = '" + Date.Today.Date + "',Estado = 'Abierta' where id_hoja = " + hoja.ToString()
-        ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
-        ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
-        ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
-        ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
-        fin = ComandoSql.ExecuteNonQuery()
-        If fin <> 1 Then
-            resultado = False
-        Else
-            resultado = True
-        End If
-        Conexion.Close()
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Update Hoja Set Referencia = " + referencia.ToString() + ",Localidad = @localidad, Fecha_origen = @fecha_origen,Fecha_destino = @fecha_destino,Importe = @importe, Pais = @pais,Motivo = @motivo, Fecha_creada = @fecha_creada,Estado = 'Abierta' where id_hoja = " + hoja.ToString()
+            ComandoSql.Parameters.AddWithValue("@localidad", If(localidad, ""))
+            ComandoSql.Parameters.AddWithValue("@fecha_origen", fecha_origen)
+            ComandoSql.Parameters.AddWithValue("@fecha_destino", fecha_destino)
+            ComandoSql.Parameters.AddWithValue("@fecha_creada", Date.Today)
+            ComandoSql.Parameters.AddWithValue("@importe", Decimal.Parse(importe, NumberStyles.Float, CultureInfo.InvariantCulture))
+            ComandoSql.Parameters.AddWithValue("@pais", If(pais, ""))
+            ComandoSql.Parameters.AddWithValue("@motivo", If(motivo, ""))
+            fin = ComandoSql.ExecuteNonQuery()
+            If fin <> 1 Then
+                resultado = False
+            Else
+                resultado = True
+            End If
+        Finally
+            Conexion.Close()
+        End Try
         Return resultado
     End Function
 
@@ -507,22 +631,24 @@ Public Class Service1
         Dim fin As Integer
 
         Conexion.Open()
-        ComandoSql.CommandText = "Select id_hoja from Hoja_Adjunto where id_hoja = " + hoja.ToString()
-        Dim dato As SqlDataReader = ComandoSql.ExecuteReader()
-        If dato.HasRows = True Then
-            ComandoSql.CommandText = "Update Hoja_Adjunto set archivo = @BinaryValue where id_hoja = " + hoja.ToString()
-            ComandoSql.Parameters.Add("@BinaryValue", System.Data.SqlDbType.VarBinary, datos.Length).Value = datos
-        Else
-            ComandoSql.CommandText = "Insert into Hoja_Adjunto values (" + hoja.ToString() + ", @BinarioValue)"
-            ComandoSql.Parameters.Add("@BinarioValue", System.Data.SqlDbType.VarBinary, datos.Length).Value = datos
-        End If
+        Try
+            ComandoSql.CommandText = "Select id_hoja from Hoja_Adjunto where id_hoja = " + hoja.ToString()
+            Dim dato As SqlDataReader = ComandoSql.ExecuteReader()
+            If dato.HasRows = True Then
+                ComandoSql.CommandText = "Update Hoja_Adjunto set archivo = @BinaryValue where id_hoja = " + hoja.ToString()
+                ComandoSql.Parameters.Add("@BinaryValue", System.Data.SqlDbType.VarBinary, datos.Length).Value = datos
+            Else
+                ComandoSql.CommandText = "Insert into Hoja_Adjunto values (" + hoja.ToString() + ", @BinarioValue)"
+                ComandoSql.Parameters.Add("@BinarioValue", System.Data.SqlDbType.VarBinary, datos.Length).Value = datos
+            End If
 
-        dato.Close()
+            dato.Close()
 
 
-        fin = ComandoSql.ExecuteNonQuery()
-
-        Conexion.Close()
+            fin = ComandoSql.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
 
         Return fin
     End Function
@@ -532,21 +658,25 @@ Public Class Service1
         Dim Den As Integer
         Dim archivo As Byte()
         Conexion.Open()
-        ComandoSql.CommandText = "Select archivo from Hoja_adjunto where id_hoja = " + hoja.ToString()
-        Dim dato As SqlDataReader = ComandoSql.ExecuteReader(CommandBehavior.CloseConnection)
-        dato.Read()
-        If dato.HasRows = True Then
-            Den = Convert.ToInt32(dato.GetBytes(0, 0, Nothing, 0, 0))
-            ReDim archivo(0 To Den - 1)
-            dato.GetBytes(0, 0, archivo, 0, Den)
-            dato.Close()
+        Try
+            ComandoSql.CommandText = "Select archivo from Hoja_adjunto where id_hoja = " + hoja.ToString()
+            Dim dato As SqlDataReader = ComandoSql.ExecuteReader(CommandBehavior.CloseConnection)
+            dato.Read()
+            If dato.HasRows = True Then
+                Den = Convert.ToInt32(dato.GetBytes(0, 0, Nothing, 0, 0))
+                ReDim archivo(0 To Den - 1)
+                dato.GetBytes(0, 0, archivo, 0, Den)
+                dato.Close()
+                Conexion.Close()
+                Return archivo
+            Else
+                dato.Close()
+                Conexion.Close()
+                Return Nothing
+            End If
+        Finally
             Conexion.Close()
-            Return archivo
-        Else
-            dato.Close()
-            Conexion.Close()
-            Return Nothing
-        End If
+        End Try
 
 
     End Function
@@ -555,16 +685,21 @@ Public Class Service1
     Public Function ComprobarFestividad(ByVal fecha As Date) As Boolean Implements IService1.ComprobarFestividad
         Dim festivo As Boolean = False
         Conexion.Open()
-        ComandoSql.CommandText = "Select * from Festivos where fecha = '" + fecha.Date.ToString() + "'"
-        Dim dato As SqlDataReader = ComandoSql.ExecuteReader(CommandBehavior.CloseConnection)
-        If dato.HasRows = True Then
-            festivo = True
-        Else
-            festivo = False
-        End If
+        Try
+            ComandoSql.Parameters.Clear()
+            ComandoSql.CommandText = "Select * from Festivos where fecha = @fecha"
+            ComandoSql.Parameters.AddWithValue("@fecha", fecha.Date)
+            Dim dato As SqlDataReader = ComandoSql.ExecuteReader(CommandBehavior.CloseConnection)
+            If dato.HasRows = True Then
+                festivo = True
+            Else
+                festivo = False
+            End If
 
-        dato.Close()
-        Conexion.Close()
+            dato.Close()
+        Finally
+            Conexion.Close()
+        End Try
         Return festivo
     End Function
 
@@ -574,14 +709,17 @@ Public Class Service1
         Dim tabla As DataTable
 
         Conexion.Open()
+        Try
 
-        ComandoSql.CommandText = "Select * from HOJA where Estado = 'Aprobada' And (Referencia = " + dept.ToString() + " OR Referencia IN (select Cod_proyecto from Proyecto where cod_dep = " + dept.ToString() + "))"
+            ComandoSql.CommandText = "Select * from HOJA where Estado = 'Aprobada' And (Referencia = " + dept.ToString() + " OR Referencia IN (select Cod_proyecto from Proyecto where cod_dep = " + dept.ToString() + "))"
 
-        AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
-        AdaptadorSql.SelectCommand = ComandoSql
-        AdaptadorSql.Fill(hojas, "HojasDepartamento")
-        tabla = hojas.Tables("HojasDepartamento")
-        Conexion.Close()
+            AdaptadorSql.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            AdaptadorSql.SelectCommand = ComandoSql
+            AdaptadorSql.Fill(hojas, "HojasDepartamento")
+            tabla = hojas.Tables("HojasDepartamento")
+        Finally
+            Conexion.Close()
+        End Try
         Return tabla
     End Function
 
@@ -590,9 +728,12 @@ Public Class Service1
         Dim fin As Integer
         Dim resultado As Boolean = False
         Conexion.Open()
-        ComandoSql.CommandText = "Delete from Hoja where id_hoja = " + hoja.ToString()
-        fin = ComandoSql.ExecuteNonQuery()
-        Conexion.Close()
+        Try
+            ComandoSql.CommandText = "Delete from Hoja where id_hoja = " + hoja.ToString()
+            fin = ComandoSql.ExecuteNonQuery()
+        Finally
+            Conexion.Close()
+        End Try
         Return fin
 
     End Function

@@ -14,6 +14,8 @@ Module Servidor
     Private ReadOnly Cerrojo As New Object
     Private ReadOnly Declarados As New Dictionary(Of String, String)
     Friend ReadOnly Inicio1900 As New Date(1900, 1, 1)
+    ' El último id dado por un INSERT en esta conexión (cada conexión tiene su hilo): @@IDENTITY.
+    <ThreadStatic> Private Identidad As Long
 
     Sub Main(ByVal args As String())
         Dim archivo As String = If(args.Length > 0, args(0), "tfc.db")
@@ -206,6 +208,7 @@ Module Servidor
     Private Sub Ejecutar(ByVal r As Respuesta, ByVal sql As String, ByVal parametros As Dictionary(Of String, Object), ByVal rpc As Boolean)
         Dim conClave As Boolean = sql.IndexOf("NO_BROWSETABLE ON", StringComparison.OrdinalIgnoreCase) >= 0
         sql = TraducirFechas(Regex.Replace(sql, "SET\s+(FMTONLY|NO_BROWSETABLE)\s+(ON|OFF)\s*;?", "", RegexOptions.IgnoreCase).Trim())
+        sql = Regex.Replace(sql, "@@IDENTITY", Identidad.ToString(), RegexOptions.IgnoreCase)
         Dim fin As Byte = If(rpc, CByte(&HFF), CByte(&HFD))
         Dim estado As Integer = 0
         Try
@@ -224,6 +227,11 @@ Module Servidor
                             r.Done(fin, &H10 Or If(rpc, 1, 0), curcmd, lector.RecordsAffected)
                         End If
                     End Using
+                    If sql.StartsWith("INSERT", StringComparison.OrdinalIgnoreCase) Then
+                        cmd.Parameters.Clear()
+                        cmd.CommandText = "SELECT last_insert_rowid()"
+                        Identidad = CLng(cmd.ExecuteScalar())
+                    End If
                 End Using
             End SyncLock
         Catch ex As Exception
