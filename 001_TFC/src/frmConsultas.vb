@@ -15,9 +15,11 @@ Public Class frmConsultas
             Try
                 If modulo_inicio.consulta = "Normal" Then
                     ds = obj.HojasEmpleado(modulo_inicio.cod_emp)
+                    obj.Close()
                     ConsultaNormal()
                 ElseIf modulo_inicio.consulta = "Departamento" Then
                     ds = obj.HojasDepartamento(modulo_inicio.dept_emp)
+                    obj.Close()
                     ConsultaJefeDepartamento()
                 ElseIf modulo_inicio.consulta = "Proyecto" Then
                     ds = obj.HojasProyecto(modulo_inicio.ProyectoResponsable)

@@ -326,7 +326,7 @@ Public Class frmDetallesHoja
         Try
             Dim resultado As Windows.Forms.DialogResult
             ' If the user answers No, the file remains, and the move below throws an IOException,
-            ' which the caller shows as a message.
+            ' which the caller shows as a message; the temporary file is deleted all the same.
             If (File.Exists(ruta)) Then
                 resultado = MessageBox.Show("Ya existe un archivo con el mismo nombre. ¿Desea sobreescribirlo?", "Archivo existente", MessageBoxButtons.YesNo)
                 If (resultado = Windows.Forms.DialogResult.Yes) Then
@@ -357,7 +357,11 @@ Public Class frmDetallesHoja
 
             'Al cerrar el archivo lo trasladamos a su
             'destino.
-            File.Move(archivoTemporal, ruta)
+            Try
+                File.Move(archivoTemporal, ruta)
+            Finally
+                File.Delete(archivoTemporal)
+            End Try
 
         Catch ex As Exception
             Throw

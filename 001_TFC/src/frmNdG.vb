@@ -226,9 +226,12 @@ Public Class frmNdG
             btnSalir.Location = New Size(572, 496)
             Me.Size = New Size(719, 560)
 
-            ' gbGeneral is one shared group box reused on every refresh. It is cleared first so
-            ' the buttons and labels are not added twice, and the old buttons are dropped together
+            ' gbGeneral is one shared group box reused on every refresh. It is emptied first so
+            ' the buttons and labels are not added twice, and the old controls are disposed together
             ' with their click handlers.
+            For Each elemento As Control In gbGeneral.Controls.Cast(Of Control)().ToArray()
+                elemento.Dispose()
+            Next
             gbGeneral.Controls.Clear()
             gbGeneral.Visible = True
             gbGeneral.Text = "Acciones sobre el departamento"
@@ -328,6 +331,9 @@ Public Class frmNdG
             btnSalir.Location = New Size(572, 456)
             Me.Size = New Size(719, 530)
 
+            For Each elemento As Control In gbGeneral.Controls.Cast(Of Control)().ToArray()
+                elemento.Dispose()
+            Next
             gbGeneral.Controls.Clear()
             gbGeneral.Visible = True
             gbGeneral.Text = "Acciones sobre el proyecto " & modulo_inicio.ProyectoResponsable.ToString
