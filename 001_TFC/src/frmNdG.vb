@@ -121,8 +121,11 @@ Public Class frmNdG
             gbHojas.Controls.Add(PanelHoja)
             'Limpiar los elementos del panel para que no esté duplicados
             Dim elementos As Integer = PanelHoja.Controls.Count
-            ' Each call creates a new "no sheets" label. Clearing the panel removes the previous
-            ' label, and dgvHoja and btnDetalles are put back only when there is a sheet.
+            ' Each call creates a new "no sheets" label. The previous label is disposed and the
+            ' panel cleared, and dgvHoja and btnDetalles are put back only when there is a sheet.
+            For Each etiqueta As Label In PanelHoja.Controls.OfType(Of Label)().ToArray()
+                etiqueta.Dispose()
+            Next
             PanelHoja.Controls.Clear()
 
 
