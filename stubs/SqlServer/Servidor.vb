@@ -209,6 +209,7 @@ Module Servidor
         Dim conClave As Boolean = sql.IndexOf("NO_BROWSETABLE ON", StringComparison.OrdinalIgnoreCase) >= 0
         sql = TraducirFechas(Regex.Replace(sql, "SET\s+(FMTONLY|NO_BROWSETABLE)\s+(ON|OFF)\s*;?", "", RegexOptions.IgnoreCase).Trim())
         sql = Regex.Replace(sql, "@@IDENTITY", Identidad.ToString(), RegexOptions.IgnoreCase)
+        Dim orden As String = sql.Split(" "c)(0).ToUpperInvariant()
         Dim fin As Byte = If(rpc, CByte(&HFF), CByte(&HFD))
         Dim estado As Integer = 0
         Try
@@ -222,12 +223,11 @@ Module Servidor
                         If lector.FieldCount > 0 Then
                             r.Done(fin, &H10 Or If(rpc, 1, 0), &HC1, r.Resultados(lector, conClave))
                         Else
-                            Dim orden As String = sql.Split(" "c)(0).ToUpperInvariant()
                             Dim curcmd As Integer = If(orden = "INSERT", &HC3, If(orden = "DELETE", &HC4, &HC5))
                             r.Done(fin, &H10 Or If(rpc, 1, 0), curcmd, lector.RecordsAffected)
                         End If
                     End Using
-                    If sql.StartsWith("INSERT", StringComparison.OrdinalIgnoreCase) Then
+                    If orden = "INSERT" Then
                         cmd.Parameters.Clear()
                         cmd.CommandText = "SELECT last_insert_rowid()"
                         Identidad = CLng(cmd.ExecuteScalar())
