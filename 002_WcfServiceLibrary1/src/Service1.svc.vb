@@ -1,5 +1,4 @@
 Imports System.ServiceModel
-Imports System.Text
 Imports System.Data.SqlClient
 Imports System.Globalization
 
@@ -588,7 +587,6 @@ Public Class Service1
     'Eliminar gasto
     Public Function EliminarGasto(ByVal id As Integer) As Integer Implements IService1.EliminarGasto
         Dim fin As Integer
-        Dim resultado As Boolean = False
         Conexion.Open()
         Try
             ComandoSql.CommandText = "Delete from Gasto where id_gasto = " + id.ToString()
@@ -655,7 +653,7 @@ Public Class Service1
 
     'Recuperar adjunto
     Public Function RecuperarAdjunto(ByVal hoja As Integer) As Byte() Implements IService1.RecuperarAdjunto
-        Dim Den As Integer
+        Dim largo As Integer
         Dim archivo As Byte()
         Conexion.Open()
         Try
@@ -663,9 +661,9 @@ Public Class Service1
             Dim dato As SqlDataReader = ComandoSql.ExecuteReader(CommandBehavior.CloseConnection)
             dato.Read()
             If dato.HasRows = True Then
-                Den = Convert.ToInt32(dato.GetBytes(0, 0, Nothing, 0, 0))
-                ReDim archivo(0 To Den - 1)
-                dato.GetBytes(0, 0, archivo, 0, Den)
+                largo = Convert.ToInt32(dato.GetBytes(0, 0, Nothing, 0, 0))
+                ReDim archivo(0 To largo - 1)
+                dato.GetBytes(0, 0, archivo, 0, largo)
                 dato.Close()
                 Conexion.Close()
                 Return archivo
@@ -726,7 +724,6 @@ Public Class Service1
     'Borrar Hoja
     Public Function BorrarHoja(ByVal hoja As Integer) As Integer Implements IService1.BorrarHoja
         Dim fin As Integer
-        Dim resultado As Boolean = False
         Conexion.Open()
         Try
             ComandoSql.CommandText = "Delete from Hoja where id_hoja = " + hoja.ToString()
