@@ -95,7 +95,6 @@ Public Class frmConsultas
             Dim rows() As DataRow
             rows = modulo_inicio.dataset.Tables("Empleado").Select("Cod_dept = " & modulo_inicio.dept_emp.ToString)
             dt2 = modulo_inicio.dataset.Tables("Empleado").Clone
-            Dim j = 0
             Dim row2 As DataRow
             For Each row As DataRow In rows
                 dt2.ImportRow(row)

@@ -1,7 +1,4 @@
-Imports System.Data.SqlClient
-
 Public Class frmLogin
-    Private AdaptadorDept As New SqlDataAdapter
     Private passwd As String
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
         Try

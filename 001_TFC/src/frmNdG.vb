@@ -24,11 +24,10 @@ Public Class frmNdG
         Try
             Using lgin As New frmLogin
                 Dim respuesta As DialogResult
-                respuesta = New System.Windows.Forms.DialogResult
                 ' The main form stays hidden while the login dialog is open. On any result other
                 ' than OK, the application exits before any service call is made.
                 Me.Hide()
-                respuesta = frmLogin.ShowDialog(Me)
+                respuesta = lgin.ShowDialog(Me)
                 If Not respuesta = Windows.Forms.DialogResult.OK Then
                     System.Windows.Forms.Application.Exit()
                     Exit Sub

@@ -1,16 +1,13 @@
 Imports System.Data
-Imports System.Data.SqlClient
 ''' <summary>
 ''' Picker form: call one loader before showing it. Proyecto tells the double-click which value to
 ''' record.
 ''' </summary>
 Public Class frmUtil
     Inherits System.Windows.Forms.Form
-    Dim AdapHoja As New SqlDataAdapter
     Private valor_proyecto_elegido As Integer
     Private valor_gasto_elegido As String = ""
     Private valor_precio_gasto As Decimal
-    Dim DataSetProyectos As New DataSet
     Private hayproyectos As Boolean = True
 
     Private TablaProyectos As New DataTable

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Data
 Imports System.Globalization
 Imports System.Threading
@@ -9,7 +8,6 @@ Imports System.Threading
 ''' </summary>
 Module modulo_inicio
 
-    Public Ventana As New Form
     Public cod_emp As Integer
     Public nombre_emp As String
     Public dtHojas As New DataTable
