@@ -47,7 +47,7 @@ Public Class frmResultado
 
     End Sub
 
-    Public Sub New(ByVal dv As DataView, ByVal gb As Boolean)
+    Public Sub New(ByVal dv As DataView, ByVal conEmpleado As Boolean)
 
         ' Llamada necesaria para el diseñador.
         InitializeComponent()
