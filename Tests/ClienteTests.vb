@@ -146,6 +146,7 @@ Public Class ClienteTests
             nueva.txtImporteGasto.Text = "0.19"
             nueva.btnAnadirGasto.PerformClick()
             Assert.Equal("72,34", nueva.txtImporte.Text)
+            nueva.OpenFileDialog1.InitialDirectory = Path.GetTempPath()
             Using avisos As New Dialogos(Sub(d) Dialogos.Archivo(nueva.OpenFileDialog1, pdf))
                 nueva.btnAdjuntar.PerformClick()
             End Using
@@ -237,6 +238,7 @@ Public Class ClienteTests
         obj.GuardarAdjunto(id, {1, 2, 3})
         Using detalles As New frmDetallesHoja(id)
             detalles.Show()
+            detalles.SaveFileDialog1.InitialDirectory = Path.GetTempPath()
             Using avisos As New Dialogos(Sub(d) If d.Text = detalles.SaveFileDialog1.Title Then Dialogos.Archivo(detalles.SaveFileDialog1, copia) Else d.Close())
                 Dialogos.Clic(detalles.PictureBox1)
             End Using
